@@ -202,6 +202,7 @@ Public Class Form1
             grpbxAuto.Enabled = False
             grpbxManual.Enabled = False
             grpbxTemps.Enabled = False
+            grpbxFirmware.Enabled = False
 
             lblTempatCalPlane.Text = "––––––"
             lblObserved.Text = "––––––"
