@@ -131,6 +131,21 @@ Friend Class Driver
         Return seen
     End Function
 
+    Public Shared Function NewFolder() As String
+        Return IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "cal-test-" & Guid.NewGuid().ToString("N"))).FullName
+    End Function
+
+    ' Turns logging on and chooses folder in the log folder chooser; returns this month's file.
+    Public Function LogTo(folder As String) As String
+        Check("chkbxUseLogFile", True)
+        Dim chooser As Object = GetType(Form1).GetProperty("FolderBrowserDialog1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Form)
+        Boxes(Sub() Press("btnLogFilePath"), reply:=Sub(dialog)
+                                                       chooser.SelectedPath = folder
+                                                       CType(Child(dialog, Function(c) c.Text = "OK"), Button).PerformClick()
+                                                   End Sub)
+        Return IO.Path.Combine(folder, "Cal Log " & DateTime.UtcNow.ToString("yyyy MM") & ".csv")
+    End Function
+
     ' The first control inside parent, at any depth, that match accepts.
     Public Shared Function Child(parent As Control, match As Func(Of Control, Boolean)) As Control
         For Each inner As Control In parent.Controls

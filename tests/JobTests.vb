@@ -158,22 +158,16 @@ Public Class JobTests
 
     <Fact>
     Public Sub J10_EachStatusIsLoggedToTheMonthlyFile()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "cal-log-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
+        Dim folder As String = Driver.NewFolder()
+        Dim file As String
         Using d As New Driver()
             d.SetPads(0)
-            d.Check("chkbxUseLogFile", True)
-            Dim chooser As Object = GetType(Form1).GetProperty("FolderBrowserDialog1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d.Form)
-            d.Boxes(Sub() d.Press("btnLogFilePath"), reply:=Sub(dialog)
-                                                                chooser.SelectedPath = folder
-                                                                CType(Driver.Child(dialog, Function(c) c.Text = "OK"), Button).PerformClick()
-                                                            End Sub)
+            file = d.LogTo(folder)
             d.Press("btn1dBAtt")
             d.Press("btn2dBAtt")
             d.WaitFor(Function() d.Pads() = 3)
             d.Check("chkbxUseLogFile", False)
         End Using
-        Dim file As String = Path.Combine(folder, "Cal Log " & DateTime.UtcNow.ToString("yyyy MM") & ".csv")
         Dim lines As String() = IO.File.ReadAllLines(file)
         Assert.StartsWith("Date,Timestamp,Cal Ry State,Att Setting (dB)", lines(0))
         Assert.Equal(3, lines.Length)
