@@ -16,6 +16,22 @@ Friend Class Driver
 
     Shared Sub New()
         Launcher.SerialPump.Start()
+        Dim guard As New Thread(AddressOf CancelForgottenBoxes)
+        guard.IsBackground = True
+        guard.Start()
+    End Sub
+
+    ' So that no test hangs: a box that no test answers is cancelled after five seconds.
+    Private Shared Sub CancelForgottenBoxes()
+        Dim firstSeen As New Dictionary(Of Form, DateTime)
+        Do
+            Thread.Sleep(500)
+            For Each box As Form In New ArrayList(Application.OpenForms)
+                If TypeOf box Is Form1 Then Continue For
+                If Not firstSeen.ContainsKey(box) Then firstSeen(box) = DateTime.UtcNow
+                If DateTime.UtcNow - firstSeen(box) > TimeSpan.FromSeconds(5) Then box.DialogResult = DialogResult.Cancel
+            Next
+        Loop
     End Sub
 
     Public Sub New(Optional connect As Boolean = True)
