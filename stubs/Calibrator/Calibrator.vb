@@ -12,6 +12,7 @@ Module Calibrator
     Private pads As Integer                 'Bits 0..6: the 1, 2, 4 .. 64 dB pads in
     Private onAntenna As Boolean = True     'The cal relay
     Private running As Boolean              'A step calibration is going
+    Private run As Thread                   'The thread that steps the current run
     Private dwellSeconds As Integer = 10    'How long each step is held
 
     Sub Main(args As String())
@@ -48,7 +49,7 @@ Module Calibrator
                     SyncLock gate
                         If Not running Then
                             running = True
-                            Dim run As New Thread(Sub() StepRun(coldToHot))
+                            run = New Thread(Sub() StepRun(coldToHot))
                             run.IsBackground = True
                             run.Start()
                         End If
@@ -69,7 +70,7 @@ Module Calibrator
         For stepIndex As Integer = 0 To 16
             Dim heldUntil As DateTime
             SyncLock gate
-                If Not running Then Exit Sub
+                If Ended() Then Exit Sub
                 onAntenna = False
                 pads = 3 * If(coldToHot, 16 - stepIndex, stepIndex)
                 SendStatus()
@@ -78,17 +79,22 @@ Module Calibrator
             Do While DateTime.UtcNow < heldUntil
                 Thread.Sleep(20)
                 SyncLock gate
-                    If Not running Then Exit Sub
+                    If Ended() Then Exit Sub
                 End SyncLock
             Loop
         Next
         SyncLock gate
-            If Not running Then Exit Sub
+            If Ended() Then Exit Sub
             running = False
             onAntenna = True
             SendStatus()
         End SyncLock
     End Sub
+
+    ' Called with the lock held: whether this thread's run is over, even if a new one has begun.
+    Private Function Ended() As Boolean
+        Return Not running OrElse run IsNot Thread.CurrentThread
+    End Function
 
     ' One status packet: s1 bit 0 is the relay on the antenna, s2 bits 0..6 the pads and bit 7 a
     ' run going, then 0xFF. A short gap after it keeps each packet apart on the link.
