@@ -131,16 +131,21 @@ Public Class Form1
             'clicking on the active port, right-click for 'Properties', then go to the 'Port Settings' tab
             'and 'Advanced...' where you can reassign the COM port number
 
-            SerialPort1.PortName = cmbPort.Text
+            Try
+                SerialPort1.PortName = cmbPort.Text
 
-            ' The values must match the calibrator firmware: 57600 baud, 8 data bits, no parity
-            ' and 1 stop bit.
-            SerialPort1.BaudRate = 57600
-            SerialPort1.Parity = Parity.None     'default settings are 'parity = none', 'data bits = 8' and 'stop bits = 1'
-            SerialPort1.StopBits = StopBits.One
-            SerialPort1.DataBits = 8
+                ' The values must match the calibrator firmware: 57600 baud, 8 data bits, no parity
+                ' and 1 stop bit.
+                SerialPort1.BaudRate = 57600
+                SerialPort1.Parity = Parity.None     'default settings are 'parity = none', 'data bits = 8' and 'stop bits = 1'
+                SerialPort1.StopBits = StopBits.One
+                SerialPort1.DataBits = 8
 
-            SerialPort1.Open()                  'Open communication port
+                SerialPort1.Open()                  'Open communication port
+            Catch ex As Exception                   'No such port, or the port is in use
+                MsgBox("Cannot open serial port " & cmbPort.Text & ". Original error: " & ex.Message, MsgBoxStyle.Exclamation, "Port Not Available")
+                Exit Sub
+            End Try
 
             Dim bytesToSend As Byte()
             'Send status request as a test transaction
@@ -151,8 +156,8 @@ Public Class Form1
             'Note though that we're on separate threads so that the delay should not block the incoming traffic
             'from the serial port
 
-            If btnCalRy.BackColor = SystemColors.Control Then   'If Cal Ry property has not changed from default,
-                'then we did not get our expected reply from the hardware device
+            If btnCalRy.Text = "––––" Then   'If Cal Ry text has not changed from its off-line default (a status sets
+                '"ANT", "CAL" or five dashes), then we did not get our expected reply from the hardware device
                 SerialPort1.Close()
                 MsgBox("Cannot communicate with automatic calibrator hardware." + Chr(13) + Chr(10) + "Please check the serial port number and try again.", MsgBoxStyle.Exclamation, "No Hardware Found")
                 Exit Sub

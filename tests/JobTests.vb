@@ -58,12 +58,20 @@ Public Class JobTests
             Assert.Equal(Color.Pink, d.Button("btnConnect").BackColor)
             Assert.Equal("Disconnect from Calibrator", d.Button("btnConnect").Text)
             Assert.True(d.Find("grpbxFirmware").Enabled)
+            d.Press("btnCalRy")                                 'Leaves the relay on the calibration path
+            d.WaitFor(Function() d.Button("btnCalRy").Text = "–––––")
             d.Press("btnConnect")
             Assert.Equal("Connect to Calibrator", d.Button("btnConnect").Text)
             For Each group As String In {"grpbxAuto", "grpbxManual", "grpbxTemps", "grpbxFirmware"}
                 Assert.False(d.Find(group).Enabled)
             Next
             Assert.Equal("––––––", d.Find("lblAntTemp").Text)
+            d.Combo("cmbPort").Text = Driver.Port & ".gone"     'A port that is not there: a message, no crash
+            Assert.StartsWith("Port Not Available: Cannot open serial port", d.Boxes(Sub() d.Press("btnConnect")).Single())
+            Assert.Equal("Connect to Calibrator", d.Button("btnConnect").Text)
+            d.Combo("cmbPort").Text = Driver.Port               'A reply on the calibration path is a reply
+            d.Press("btnConnect")
+            Assert.Equal("Disconnect from Calibrator", d.Button("btnConnect").Text)
         End Using
     End Sub
 
