@@ -1093,18 +1093,22 @@ Public Class Form1
         Next s
 
         ' The header is written only when the file is created, so each monthly file gets it once.
-        If File.Exists(LogFileFullPath) Then
-            T = File.AppendText(LogFileFullPath)        'open/apend file if present
-            T.WriteLine(strOutLine)
-            T.Flush()                                   'write to file
-            T.Close()                                   'close file
-        Else
-            T = File.CreateText(LogFileFullPath)        'open file if not present
-            T.WriteLine(LogHeaderLine)                  'create file with header
-            T.WriteLine(strOutLine)                     'Write new line
-            T.Flush()                                   'write both lines to file
-            T.Close()                                   'close file
-        End If
+        Try
+            If File.Exists(LogFileFullPath) Then
+                T = File.AppendText(LogFileFullPath)        'open/apend file if present
+                T.WriteLine(strOutLine)
+                T.Flush()                                   'write to file
+                T.Close()                                   'close file
+            Else
+                T = File.CreateText(LogFileFullPath)        'open file if not present
+                T.WriteLine(LogHeaderLine)                  'create file with header
+                T.WriteLine(strOutLine)                     'Write new line
+                T.Flush()                                   'write both lines to file
+                T.Close()                                   'close file
+            End If
+        Catch ex As Exception                           'No such folder, or the file is locked
+            MsgBox("Cannot write to log file " & LogFileFullPath & ". Original error: " & ex.Message, MsgBoxStyle.Exclamation, "Log File Error")
+        End Try
 
     End Sub
 

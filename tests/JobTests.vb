@@ -168,19 +168,21 @@ Public Class JobTests
     Public Sub J10_EachStatusIsLoggedToTheMonthlyFile()
         Dim folder As String = Driver.NewFolder()
         Dim file As String
+        Dim lines As String()
         Using d As New Driver()
             d.SetPads(0)
             file = d.LogTo(folder)
             d.Press("btn1dBAtt")
             d.Press("btn2dBAtt")
             d.WaitFor(Function() d.Pads() = 3)
+            lines = IO.File.ReadAllLines(file)
+            Directory.Delete(folder, True)                      'A folder gone: a message, no crash
+            Assert.StartsWith("Log File Error: Cannot write to log file", d.Boxes(Sub() d.Press("btn4dBAtt")).Single())
             d.Check("chkbxUseLogFile", False)
         End Using
-        Dim lines As String() = IO.File.ReadAllLines(file)
         Assert.StartsWith("Date,Timestamp,Cal Ry State,Att Setting (dB)", lines(0))
         Assert.Equal(3, lines.Length)
         Assert.Equal({"ANT", "2.93"}, lines(2).Split(","c).Skip(2).Take(2).ToArray())
-        Directory.Delete(folder, True)
     End Sub
 
     <Fact>
