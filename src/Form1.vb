@@ -762,7 +762,7 @@ Public Class Form1
         Dim TimeDiff As TimeSpan            'Time difference between set auto cal wake up time and clock time now
         Dim bytesToSend1 As Byte()
         Dim bytesToSend0 As Byte()
-        Dim sr As StreamReader
+        Dim sr As StreamReader = Nothing
         Dim TransitTime As String
         Dim DateTimeOfTransit As DateTime
 
@@ -796,7 +796,7 @@ Public Class Form1
                         ' scan stops at the first line that yields a future target.
                         ' DateTime.Compare ignores Kind, so the parsed times are compared as they
                         ' stand against UtcNow. At end of file ReadLine returns Nothing, Parse
-                        ' throws, and the message box below reports it.
+                        ' throws, the timer is disengaged and the message box below reports it.
                         DateTimeOfTransit = DateTime.Parse(TransitTime)
                         TargetDT = DateTimeOfTransit.Subtract(TimeSpan.FromHours(TransitHrs))
                         ' Each transit gives two runs, TransitHrs before and TransitHrs after.
@@ -807,10 +807,11 @@ Public Class Form1
                             TargetDT = TargetDT.Add(TimeSpan.FromHours(TransitHrs * 2))
                         End If
                     Loop While DateTime.Compare(TargetDT, DateTime.UtcNow) <= 0
-                    sr.Close()
                 Catch ex As Exception
+                    btnTimerTransit_Click(sender, e)    'No next target: disengage first, so no later tick repeats the run
                     MessageBox.Show("Error in timer reset subroutine while reading transits file. Original error: " & ex.Message)
-
+                Finally
+                    If sr IsNot Nothing Then sr.Close()
                 End Try
 
             Else    'Using daily mode
@@ -1147,7 +1148,7 @@ Public Class Form1
         Dim FileStream As System.IO.Stream = Nothing
         Dim TransitTime As String
         Dim DateTimeOfTransit As DateTime
-        Dim sr As StreamReader
+        Dim sr As StreamReader = Nothing
 
         If btnTimerTransit.BackColor = Color.Pink Then     'If Timer currently running, then clicking will turn it off.
             TransitTiming = False                          'Set transit based auto cal flag off
@@ -1202,9 +1203,11 @@ Public Class Form1
                     End If
                 Loop While DateTime.Compare(TargetDT, DateTime.UtcNow) <= 0
 
-                sr.Close()
             Catch ex As Exception
                 MessageBox.Show("Error in transits file subroutine. Original error: " & ex.Message)
+                Exit Sub                            'No future transit: the timer is not engaged
+            Finally
+                If sr IsNot Nothing Then sr.Close()
             End Try
 
             TransitTiming = True    'Update state flag for transit-based auto calibration

@@ -206,11 +206,15 @@ Public Class JobTests
     <Fact>
     Public Sub J12_TransitTimerRunsBeforeTheTransit()
         Dim transits As String = Path.GetTempFileName()
-        Dim transit As DateTime = DateTime.UtcNow.AddHours(0.1).AddSeconds(3)
-        IO.File.WriteAllLines(transits, {transit.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"), transit.ToString("yyyy-MM-dd HH:mm:ss")})
+        Dim past As String = DateTime.UtcNow.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss")
+        IO.File.WriteAllLines(transits, {past})
         Using d As New Driver()
             d.Boxes(Sub() d.Press("btnTransitsFile"), reply:=Sub(dialog) ChooseFile(dialog, transits))
             d.Type("txtTransitHours", "0.1")
+            Assert.Contains("Error in transits file subroutine", d.Boxes(Sub() d.Press("btnTimerTransit")).Single())
+            Assert.Equal("Engage Timer", d.Button("btnTimerTransit").Text)     'No future transit: not engaged
+            Dim transit As DateTime = DateTime.UtcNow.AddHours(0.1).AddSeconds(3)
+            IO.File.WriteAllLines(transits, {past, transit.ToString("yyyy-MM-dd HH:mm:ss")})
             d.Press("btnTimerTransit")
             Assert.Equal("Disengage Timer", d.Button("btnTimerTransit").Text)
             Assert.False(d.Button("btnTimer").Enabled)
@@ -219,6 +223,18 @@ Public Class JobTests
             Assert.InRange(TimeSpan.Parse(d.Find("lblTimeUntilNextCal").Text).TotalSeconds, 11 * 60 + 40, 12 * 60)
             d.Press("btnTimerTransit")
             Assert.True(d.Button("btnTimer").Enabled)
+            IO.File.WriteAllLines(transits, {past, DateTime.UtcNow.AddHours(0.1).AddSeconds(3).ToString("yyyy-MM-dd HH:mm:ss")})
+            d.Press("btnTimerTransit")
+            Dim timer As Timer = GetType(Form1).GetProperty("Timer1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d.Form)
+            Dim tickingAtBox As Boolean = False                 'No later transit: the timer stops before its one message
+            Dim answer As Action(Of Form) = Sub(box)
+                                                tickingAtBox = tickingAtBox Or timer.Enabled
+                                                timer.Enabled = False                           'So that a fault fails, not stacks boxes
+                                                box.DialogResult = DialogResult.OK
+                                            End Sub
+            Assert.Contains("Error in timer reset subroutine", d.Boxes(Sub() IO.File.WriteAllLines(transits, {past}), reply:=answer).Single())
+            Assert.False(tickingAtBox)
+            Assert.Equal("Engage Timer", d.Button("btnTimerTransit").Text)
         End Using
         IO.File.Delete(transits)
     End Sub
