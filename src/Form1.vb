@@ -712,7 +712,7 @@ Public Class Form1
             'Validation check for repeat interval and cal start time
             Try
                 'If 24 is not evenly divisible by the repeat hours
-                If Math.Round(24 Mod CDec(Me.txtRepeatHours.Text), 10) > 0 Then 'If out of range (or not the result of a division into 24 ...
+                If CDec(Me.txtRepeatHours.Text) < 0 Or Math.Round(24 Mod CDec(Me.txtRepeatHours.Text), 10) > 0 Then 'If out of range (or not the result of a division into 24 ...
                     'Inform user that repeat period must be evenly divisible into 24
                     MsgBox("Cal repeat hours must be a number evenly divisible into 24", MsgBoxStyle.Exclamation, "Invalid Repeat Period")
                     Exit Sub
