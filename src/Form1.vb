@@ -1145,7 +1145,6 @@ Public Class Form1
         'from the current time and advancing the target by 2x the interval between cal runs.  This
         'is done in the Timer1_Tick subroutine.
 
-        Dim FileStream As System.IO.Stream = Nothing
         Dim TransitTime As String
         Dim DateTimeOfTransit As DateTime
         Dim sr As StreamReader = Nothing
