@@ -479,7 +479,7 @@ Public Class Form1
         '#########################################################################################################
         Dim bytesToSend As Byte()       'Bytes to send to uC hardware
         Dim intvalue As Byte
-        Dim bytesToRead As Byte()
+        Dim bytesToSendS As Byte()
 
         Try
             ' CInt throws on non-numeric text, which the Catch handles. The 1 to 255 range check
@@ -488,12 +488,12 @@ Public Class Form1
                 MsgBox("Cal step dwell time must be an integer between 1 and 255 seconds inclusive.", MsgBoxStyle.Exclamation, "Invalid Dwell Time Value")
             Else    'Time conversion to binary successful and time is within bounds
                 intvalue = CInt(txtStepDwellTime.Text)      'Convert to Byte and send message over serial
-                bytesToSend = {&HAC, CByte(intvalue)}           'Command, dwell time value in seconds
+                bytesToSend = {&HAC, intvalue}           'Command, dwell time value in seconds
                 SerialPort1.Write(bytesToSend, 0, 2)
 
                 'Retrieve updated status flags after this command has completed
-                bytesToRead = {&H53}
-                SerialPort1.Write(bytesToRead, 0, 1)
+                bytesToSendS = {&H53}
+                SerialPort1.Write(bytesToSendS, 0, 1)
             End If
         Catch ex As Exception
             MsgBox("Cal step dwell time must be an intgeer between 1 and 255 seconds inclusive.", MsgBoxStyle.Exclamation, "Invalid Delay Value")
