@@ -66,8 +66,9 @@ Public Class RuleTests
     <Fact>
     Public Sub ParameterBoxThatIsNotANumberGivesItsMessage()
         Using d As New Driver()
+            Dim parameters As String() = {"txtNoiseGenTemp", "txtStepAttInsLoss", "txtSplitterInsertionLoss", "txtFeedLineLoss", "txtNoiseFigure"}
             d.Check("chkbxSplitter", True)
-            For Each box As String In {"txtNoiseGenTemp", "txtStepAttInsLoss", "txtSplitterInsertionLoss", "txtFeedLineLoss", "txtNoiseFigure"}
+            For Each box As String In parameters
                 d.Type(box, "n/a")
             Next
             Dim boxes As List(Of String) = d.Boxes(Sub() d.Check("chkbxSplitter", False), 4)
@@ -75,7 +76,7 @@ Public Class RuleTests
                          boxes.Select(Function(b) b.Substring(0, b.IndexOf(":"))))
             Assert.Equal("Invalid Splitter Insertion Loss: Splitter insertion loss must be a number >= 0.",
                          d.Boxes(Sub() d.Check("chkbxSplitter", True), 5)(2))
-            For Each box As String In {"txtNoiseGenTemp", "txtStepAttInsLoss", "txtSplitterInsertionLoss", "txtFeedLineLoss", "txtNoiseFigure"}
+            For Each box As String In parameters
                 d.Type(box, "1")
             Next
         End Using
